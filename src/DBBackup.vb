@@ -58,6 +58,7 @@ Public Class DBBackup
                             Dim delConfirm As New DeleteConfirm
                             Dim dr As DialogResult
                             dr = delConfirm.ShowDialog()
+                            delConfirm.Dispose()
 
                             ' Any result other than OK, including closing the dialog, counts as
                             ' cancel and runs nothing.
@@ -68,7 +69,7 @@ Public Class DBBackup
                                     ' only after the copy has finished. A missing script raises
                                     ' FileNotFoundException and leaves the form open for another
                                     ' try. The returned value is not read.
-                                    x = Shell("C:\Sales_Backup_Files\scripts\backupdb.bat " + TextBoxUserNameBackup.Text, AppWinStyle.NormalFocus, True)
+                                    x = Shell("C:\Sales_Backup_Files\scripts\backupdb.bat """ + TextBoxUserNameBackup.Text + """", AppWinStyle.NormalFocus, True)
                                     Me.Close()
                                 Catch ex As IO.FileNotFoundException
                                     MessageBox.Show("Script file Not Found", "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -82,7 +83,7 @@ Public Class DBBackup
                         Else
                             Try
                                 Dim x As Integer
-                                x = Shell("C:\Sales_Backup_Files\scripts\backupdb.bat " + TextBoxUserNameBackup.Text, AppWinStyle.NormalFocus, True)
+                                x = Shell("C:\Sales_Backup_Files\scripts\backupdb.bat """ + TextBoxUserNameBackup.Text + """", AppWinStyle.NormalFocus, True)
                                 Me.Close()
                             Catch ex As IO.FileNotFoundException
                                 MessageBox.Show("Script file Not Found", "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -143,21 +144,24 @@ Public Class DBBackup
                 ' test file for data file
                 Dim fileExists As Boolean
                 fileExists = ExistsFile(PathMDFVirtualStore)
-                ' Restore checks only the directory and the live .mdf. The confirm dialog appears
+                ' Restore checks the directory and both backed-up files. The confirm dialog appears
                 ' only when a live data file would be replaced; otherwise the script runs without
                 ' asking.
-                If fileExists Then
+                If Not ExistsFile(PathTestToSalesBackupFiles + "\RSContactSales.mdf") OrElse Not ExistsFile(PathTestToSalesBackupFiles + "\RSContactSales_log.LDF") Then
+                    MessageBox.Show("Backup files do not exist")
+                ElseIf fileExists Then
                     ' ask the user if she/ he wants to replace existing DB before the DB is replaced
                     ' two database files login and data base if they exist can be replaced with the back up data base files
                     ' if the backup files exist.  then run the batchfile to copy over DB to replace DB.
                     Dim delConfirm As New DeleteConfirm
                     Dim dr As DialogResult
                     dr = delConfirm.ShowDialog()
+                    delConfirm.Dispose()
 
                     If dr = Windows.Forms.DialogResult.OK Then
                         Try
                             Dim x As Integer
-                            x = Shell("C:\Sales_Backup_Files\scripts\restoredb.bat " + TextBoxUserNameRestore.Text, AppWinStyle.NormalFocus, True)
+                            x = Shell("C:\Sales_Backup_Files\scripts\restoredb.bat """ + TextBoxUserNameRestore.Text + """", AppWinStyle.NormalFocus, True)
                             Me.Close()
                         Catch ex As IO.FileNotFoundException
                             MessageBox.Show("Script file Not Found", "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -169,7 +173,7 @@ Public Class DBBackup
                 Else
                     Try
                         Dim x As Integer
-                        x = Shell("C:\Sales_Backup_Files\scripts\restoredb.bat " + TextBoxUserNameRestore.Text, AppWinStyle.NormalFocus, True)
+                        x = Shell("C:\Sales_Backup_Files\scripts\restoredb.bat """ + TextBoxUserNameRestore.Text + """", AppWinStyle.NormalFocus, True)
                         Me.Close()
                     Catch ex As IO.FileNotFoundException
                         MessageBox.Show("Script file Not Found", "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)

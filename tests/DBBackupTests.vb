@@ -104,6 +104,13 @@ Public Class DBBackupTests
         Assert.True(clicked.Closed)
         Assert.Equal("live data", IO.File.ReadAllText(Backups & "RSContactSales.mdf"))
         Assert.Equal("live log", IO.File.ReadAllText(Backups & "RSContactSales_log.LDF"))
+
+        Dim spaced = Databases.Replace("\alice\", "\alice smith\")
+        IO.Directory.CreateDirectory(spaced)
+        IO.File.WriteAllText(spaced & "RSContactSales.mdf", "spaced data")
+        IO.File.WriteAllText(spaced & "RSContactSales_log.LDF", "spaced log")
+        Assert.True(ClickOn("Backup", "alice smith").Closed)
+        Assert.Equal("spaced data", IO.File.ReadAllText(Backups & "RSContactSales.mdf"))
     End Sub
 
     <Fact>
@@ -125,6 +132,9 @@ Public Class DBBackupTests
     <Fact>
     Public Sub RestorePutsTheBackupInPlaceOfTheLiveFiles()
         LayScripts()
+        AssertShows("Backup files do not exist", "Restore", "alice")
+        Assert.Equal("live data", IO.File.ReadAllText(Databases & "RSContactSales.mdf"))
+
         IO.File.WriteAllText(Backups & "RSContactSales.mdf", "backed-up data")
         IO.File.WriteAllText(Backups & "RSContactSales_log.LDF", "backed-up log")
         Dim cancelled = ClickOn("Restore", "alice", confirm:=False)
