@@ -64,12 +64,11 @@ Public Class DBBackup
                             ' cancel and runs nothing.
                             If dr = Windows.Forms.DialogResult.OK Then
                                 Try
-                                    Dim x As Integer
                                     ' Shell waits for the batch script to end, so the form closes
                                     ' only after the copy has finished. A missing script raises
                                     ' FileNotFoundException and leaves the form open for another
-                                    ' try. The returned value is not read.
-                                    x = Shell("C:\Sales_Backup_Files\scripts\backupdb.bat """ + TextBoxUserNameBackup.Text + """", AppWinStyle.NormalFocus, True)
+                                    ' try.
+                                    Shell("C:\Sales_Backup_Files\scripts\backupdb.bat """ + TextBoxUserNameBackup.Text + """", AppWinStyle.NormalFocus, True)
                                     Me.Close()
                                 Catch ex As IO.FileNotFoundException
                                     MessageBox.Show("Script file Not Found", "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -82,8 +81,7 @@ Public Class DBBackup
                             'skip asking if user wants to overwrite backup file
                         Else
                             Try
-                                Dim x As Integer
-                                x = Shell("C:\Sales_Backup_Files\scripts\backupdb.bat """ + TextBoxUserNameBackup.Text + """", AppWinStyle.NormalFocus, True)
+                                Shell("C:\Sales_Backup_Files\scripts\backupdb.bat """ + TextBoxUserNameBackup.Text + """", AppWinStyle.NormalFocus, True)
                                 Me.Close()
                             Catch ex As IO.FileNotFoundException
                                 MessageBox.Show("Script file Not Found", "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -160,8 +158,7 @@ Public Class DBBackup
 
                     If dr = Windows.Forms.DialogResult.OK Then
                         Try
-                            Dim x As Integer
-                            x = Shell("C:\Sales_Backup_Files\scripts\restoredb.bat """ + TextBoxUserNameRestore.Text + """", AppWinStyle.NormalFocus, True)
+                            Shell("C:\Sales_Backup_Files\scripts\restoredb.bat """ + TextBoxUserNameRestore.Text + """", AppWinStyle.NormalFocus, True)
                             Me.Close()
                         Catch ex As IO.FileNotFoundException
                             MessageBox.Show("Script file Not Found", "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
@@ -172,8 +169,7 @@ Public Class DBBackup
                     End If
                 Else
                     Try
-                        Dim x As Integer
-                        x = Shell("C:\Sales_Backup_Files\scripts\restoredb.bat """ + TextBoxUserNameRestore.Text + """", AppWinStyle.NormalFocus, True)
+                        Shell("C:\Sales_Backup_Files\scripts\restoredb.bat """ + TextBoxUserNameRestore.Text + """", AppWinStyle.NormalFocus, True)
                         Me.Close()
                     Catch ex As IO.FileNotFoundException
                         MessageBox.Show("Script file Not Found", "Error", MessageBoxButtons.OK, MessageBoxIcon.Hand)
