@@ -199,14 +199,12 @@ Public Class DBBackup
     Public Shared Function ExistsDir(ByVal path As String) As Boolean
         ' Directory.Exists returns False rather than throwing for a bad path or a folder it cannot
         ' read. Either case shows up as "does not exist".
-        Dim ret As Boolean = IO.Directory.Exists(path)
-        Return ret
+        Return IO.Directory.Exists(path)
     End Function
 
     ' code that perfomrs the actual function of locating file
     Public Shared Function ExistsFile(ByVal path As String) As Boolean
-        Dim ret As Boolean = IO.File.Exists(path)
-        Return ret
+        Return IO.File.Exists(path)
     End Function
 
     Public Shared Sub Delete(ByVal path As String)
