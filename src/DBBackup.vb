@@ -116,13 +116,13 @@ Public Class DBBackup
     ''' </summary>
     Private Sub ButtonRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonRestore.Click
 
-        Dim UserName, PathToTestRestore, PathMDFVirtualStore, FilePathLogFileVirtualStore, PathTestToSalesBackupFiles As String
+        Dim UserName, PathToTestRestore, PathMDFVirtualStore, FilePathLogFileVirtualStore, TestDirForSalesBackupFiles As String
 
         UserName = TextBoxUserNameRestore.Text
         PathToTestRestore = "C:\Users\" + UserName + "\AppData\" + "Local\VirtualStore\Program Files\Dranolio Computer Consulting\Dranolio's Really Simple Sales System 1\Databases\"
         PathMDFVirtualStore = "C:\Users\" + UserName + "\AppData\" + "Local\VirtualStore\Program Files\Dranolio Computer Consulting\Dranolio's Really Simple Sales System 1\Databases\RSContactSales.mdf"
         FilePathLogFileVirtualStore = "C:\Users\" + UserName + "\AppData\" + "Local\VirtualStore\Program Files\Dranolio Computer Consulting\Dranolio's Really Simple Sales System 1\Databases\RSContactSales_log.LDF"
-        PathTestToSalesBackupFiles = "C:\Sales_backup_Files\Really Simple Sales System v1"
+        TestDirForSalesBackupFiles = "C:\Sales_backup_Files\Really Simple Sales System v1"
 
 
         '' go here if empty
@@ -145,7 +145,7 @@ Public Class DBBackup
                 ' Restore checks the directory and both backed-up files. The confirm dialog appears
                 ' only when a live data file would be replaced; otherwise the script runs without
                 ' asking.
-                If Not ExistsFile(PathTestToSalesBackupFiles + "\RSContactSales.mdf") OrElse Not ExistsFile(PathTestToSalesBackupFiles + "\RSContactSales_log.LDF") Then
+                If Not ExistsFile(TestDirForSalesBackupFiles + "\RSContactSales.mdf") OrElse Not ExistsFile(TestDirForSalesBackupFiles + "\RSContactSales_log.LDF") Then
                     MessageBox.Show("Backup files do not exist")
                 ElseIf fileExists Then
                     ' ask the user if she/ he wants to replace existing DB before the DB is replaced
